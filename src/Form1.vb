@@ -281,7 +281,10 @@ Partial Public Class Form1
                 sysState = Nothing
             End If
 
-            If sysState = "SystemState" Then
+            ' cmdSave_Click writes no exclusion line when there are no exclusions.
+            If sysState = "SystemState" And ExclVal = Nothing Then
+                fromVars = SelectVal & vbCrLf & sysState
+            ElseIf sysState = "SystemState" Then
                 fromVars = SelectVal & vbCrLf & ExclVal & vbCrLf & sysState
             Else
                 fromVars = SelectVal & vbCrLf & ExclVal
@@ -794,7 +797,7 @@ quitApp:
                 Else
                     ' Only one folder is added per dialog, each on its own line in the selections
                     ' list.
-                    If FolderBrowserDialog1.SelectedPath.ToString.Contains(txtSelections.Text) Then
+                    If txtSelections.Text.Contains(FolderBrowserDialog1.SelectedPath.ToString) Then
                         MsgBox("You selected an item that is already in the Selections list.", , "Duplication:")
                     Else
                         txtSelections.Text += vbCrLf & FolderBrowserDialog1.SelectedPath
@@ -880,9 +883,8 @@ quitApp:
         Dim destFolder = txtDest.Text
 
 
-        ' Nothing is done here; execution goes on to skipClose and the form stays open.
         If cmdSave.Text = "&Close" Then
-            'Do Nothing
+            Me.Close()
         Else
 
             Try

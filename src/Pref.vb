@@ -215,7 +215,7 @@ Public Class Pref
         Try
             If chkYearly.CheckState = CheckState.Unchecked Then
                 msgResp = MsgBox("Enabling Yearly backups will override your normal backup selections and perform a backup of" & vbCrLf &
-                "your montly full backups located in " & DestD & "\" & My.Computer.Name & "\Monthly Full." & vbCrLf &
+                "your montly full backups located in " & DestD & "\Monthly Full." & vbCrLf &
                 "It is recomended that you then move this backup set off site to a safe location!" & vbCrLf &
                 "On completion of this backup your normal Jan 1st job will run as usual." & vbCrLf &
                 "Do you want to proceed?", MsgBoxStyle.YesNo, "Attention:")
