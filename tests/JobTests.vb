@@ -54,6 +54,8 @@ Public Class JobTests
         Assert.Equal("/backups\soloBackup\pc", form.txtDest.Text)
         Assert.Equal(CheckState.Checked, form.chkSysState.CheckState)
         Assert.Equal("Unlicensed", Settings.Licensed)
+        Settings.Reload()
+        Assert.Equal("Checked", Settings.showAbout)
         Assert.DoesNotContain("Unlicensed", File.ReadAllText(InFolder("sbl.dat")))
         Licence("*" & Settings.InstallDate.ToShortDateString).DecryptFile()
         Assert.Equal("Unlicensed", File.ReadAllLines(InFolder("sbl.dat"))(2))

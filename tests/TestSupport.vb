@@ -139,7 +139,10 @@ Friend Module Program
         For Each open As Form In Application.OpenForms.Cast(Of Form).ToList
             open.Close()
         Next
-        Settings.Reset()
+        For Each saved In Directory.GetFiles(Home, "user.config", SearchOption.AllDirectories)
+            File.Delete(saved)
+        Next
+        Settings.Reload()
         For Each name In {"sbl.dat", "lr.dat", "lr.txt"}
             File.Delete(InFolder(name))
         Next
