@@ -34,7 +34,7 @@ Public Class JobTests
         End Using
     End Function
 
-    Private Shared Function RunBackupNow(ByVal files As String) As String
+    Friend Shared Function RunBackupNow(ByVal files As String) As String
         Dim dest = SavedSet(files)
         Settings.noSunday = "Checked"
         Settings.noMonthly = "Checked"

@@ -23,16 +23,10 @@ Public Class RuleTests
     <Fact>
     Public Sub DailyRunIsNormalWhenAlwaysFullAndSkippedWhenNoDaily()
         Dim files = Fresh()
-        Dim form = Start()
-        form.txtSelections.Text = files
-        form.txtDest.Text = files & "\dest"
-        Click(form.cmdSave, "No")
-        Settings.noSunday = "Checked"
-        Settings.noMonthly = "Checked"
         Settings.AlwaysFull = "Checked"
         Dim day = Now.DayOfWeek.ToString
         Dim log = Path.Combine(Home, ".local/share/Microsoft/Windows NT/NTBackup/data", day & " Incremental Backup.log")
-        Click(Start().RunBackupNowToolStripMenuItem)
+        JobTests.RunBackupNow(files)
         Assert.Contains("Backup type: normal", File.ReadAllText(log))
         File.Delete(log)
         Settings.noDaily = "Checked"
