@@ -240,10 +240,10 @@ Partial Public Class Form1
             emailPasswordVal = My.Settings.emailPassword.ToString
             emailNetworkVal = My.Settings.chkDefaultCred.ToString
 
-            ' The recipient address is also used as the sender.
+            ' The first recipient address is also used as the sender.
             If emailOptionVal = "Checked" Then
                 recpt = emailRecptVal
-                from = emailRecptVal
+                from = emailRecptVal.Split(","c)(0).Trim
                 subject = "soloBackup Results for: " & My.Computer.Name & " on " & Now.Date
                 server = emailServerVal
                 username = emailUsernameVal

@@ -207,9 +207,11 @@ Public Class JobTests
             Dim files = Fresh()
             Settings.emailOption = "Checked"
             Settings.emailServer = "localhost:" & sink.Port
-            Settings.emailRecpt = "admin@example.com"
+            Settings.emailRecpt = "admin@example.com, boss@example.com"
             RunBackupNow(files)
+            Assert.Contains("MAIL FROM:<admin@example.com>", sink.Conversation)
             Assert.Contains("RCPT TO:<admin@example.com>", sink.Conversation)
+            Assert.Contains("RCPT TO:<boss@example.com>", sink.Conversation)
             Assert.Contains("Subject: soloBackup Results for: ", sink.Conversation)
             Assert.Contains("Backup type: incremental", sink.Conversation)
         End Using
