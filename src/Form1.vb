@@ -237,7 +237,7 @@ Partial Public Class Form1
             emailServerVal = My.Settings.emailServer.ToString
             emailRecptVal = My.Settings.emailRecpt.ToString
             emailUsernameVal = My.Settings.emailUserName.ToString
-            emailPasswordVal = My.Settings.emailPassword.ToString
+            emailPasswordVal = ePref.UnprotectPassword(My.Settings.emailPassword.ToString)
             emailNetworkVal = My.Settings.chkDefaultCred.ToString
 
             ' The first recipient address is also used as the sender.
@@ -738,28 +738,29 @@ skipper:
                 'Assiging the scheduled Backup.log file to the body of the file
                 'which will be used in the email
                 body = readLine
-                Dim mailClient As SmtpClient = New SmtpClient(mailServer)
-                mailClient.Port = portNo
+                Using mailClient As SmtpClient = New SmtpClient(mailServer)
+                    mailClient.Port = portNo
 
-                'Depending on the settings the user chooses the type of authentication used 
-                'in sending the email.  Defult is no Authentication.
-                mailClient.Timeout = 10000
-                ' There are three cases. "Checked" uses the logged-on user's network credentials.
-                ' A blank user name sends without credentials. Otherwise the stored user name and
-                ' password are sent.
-                If emailNetworkVal = "Checked" Then
-                    mailClient.Credentials = CredentialCache.DefaultNetworkCredentials
-                Else
-                    If username = Nothing Then
-                        mailClient.UseDefaultCredentials = False
+                    'Depending on the settings the user chooses the type of authentication used 
+                    'in sending the email.  Defult is no Authentication.
+                    mailClient.Timeout = 10000
+                    ' There are three cases. "Checked" uses the logged-on user's network credentials.
+                    ' A blank user name sends without credentials. Otherwise the stored user name and
+                    ' password are sent.
+                    If emailNetworkVal = "Checked" Then
+                        mailClient.Credentials = CredentialCache.DefaultNetworkCredentials
                     Else
-                        Dim mailCred As New NetworkCredential(username, password)
-                        mailClient.Credentials = mailCred
+                        If username = Nothing Then
+                            mailClient.UseDefaultCredentials = False
+                        Else
+                            Dim mailCred As New NetworkCredential(username, password)
+                            mailClient.Credentials = mailCred
+                        End If
                     End If
-                End If
 
-                'Send the email
-                mailClient.Send(from, recpt, subject, body)
+                    'Send the email
+                    mailClient.Send(from, recpt, subject, body)
+                End Using
 
             End If
             WindowState = FormWindowState.Normal
@@ -797,7 +798,7 @@ quitApp:
                 Else
                     ' Only one folder is added per dialog, each on its own line in the selections
                     ' list.
-                    If txtSelections.Text.Contains(FolderBrowserDialog1.SelectedPath.ToString) Then
+                    If txtSelections.Lines.Contains(FolderBrowserDialog1.SelectedPath.ToString) Then
                         MsgBox("You selected an item that is already in the Selections list.", , "Duplication:")
                     Else
                         txtSelections.Text += vbCrLf & FolderBrowserDialog1.SelectedPath
@@ -846,11 +847,11 @@ quitApp:
 
                 ' Exclusions are stored one per line as "path /Exclude". ImportFile relies on that
                 ' suffix to tell them apart from selections.
-                If txtExclude.Text.Contains(FolderBrowserDialog1.SelectedPath & " /Exclude") Then
+                If txtExclude.Lines.Contains(FolderBrowserDialog1.SelectedPath & " /Exclude") Then
                     MsgBox("The item you selected is already in the Exclude list.", , "Duplicate:")
                 Else
-                    ' A path found anywhere in the Selections text is refused as an exclusion.
-                    If txtSelections.Text.Contains(FolderBrowserDialog1.SelectedPath.ToString) Then
+                    ' A path that is a line of the Selections list is refused as an exclusion.
+                    If txtSelections.Lines.Contains(FolderBrowserDialog1.SelectedPath.ToString) Then
                         MsgBox("You are trying to exclude an item that's listed" _
                                & vbCrLf & "in the Selections list. If you don't want to backup" _
                                & vbCrLf & "this selection then remove it from the Selections list.", , "Error:")

@@ -83,7 +83,7 @@ Public Class LicReq
             emailNetworkVal = My.Settings.chkDefaultCred.ToString
             emailserverVal = My.Settings.emailServer.ToString
             username = My.Settings.emailUserName.ToString
-            password = My.Settings.emailPassword.ToString
+            password = ePref.UnprotectPassword(My.Settings.emailPassword.ToString)
             Dim strCurInfo As String = currentDirectory & "\lr.dat"
             Dim strCurInfoTXT As String = "MAC:" & My.Settings.MAC.ToString & vbCrLf & _
             My.Settings.InstallDate.ToShortDateString & vbCrLf & _

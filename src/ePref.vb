@@ -3,6 +3,7 @@ Imports System
 Imports System.Windows.Forms
 Imports System.Diagnostics
 Imports System.Net.Mail
+Imports System.Security.Cryptography
 
 Public Class ePref
     Dim emailOptionVal, emailServerVal, emailRecptVal, emailUsernameVal, emailPasswordVal, emailNetworkVal As String
@@ -19,6 +20,24 @@ Public Class ePref
         EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message.ToString, EventLogEntryType.Error)
     End Sub
 
+    ''' <summary>
+    ''' The mail password is kept in the settings encrypted for the current user (DPAPI), as
+    ''' Base64. A password saved in plain text before that is read as it stands.
+    ''' </summary>
+    Friend Shared Function ProtectPassword(ByVal plain As String) As String
+        Return Convert.ToBase64String(ProtectedData.Protect(System.Text.Encoding.UTF8.GetBytes(plain), Nothing, DataProtectionScope.CurrentUser))
+    End Function
+
+    Friend Shared Function UnprotectPassword(ByVal stored As String) As String
+        Try
+            Return System.Text.Encoding.UTF8.GetString(ProtectedData.Unprotect(Convert.FromBase64String(stored), Nothing, DataProtectionScope.CurrentUser))
+        Catch ex As FormatException
+            Return stored
+        Catch ex As CryptographicException
+            Return stored
+        End Try
+    End Function
+
     Private Sub ePref_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Cancel.Text = "&Cancel"
@@ -28,7 +47,7 @@ Public Class ePref
             emailServerVal = My.Settings.emailServer.ToString
             emailRecptVal = My.Settings.emailRecpt.ToString
             emailUsernameVal = My.Settings.emailUserName.ToString
-            emailPasswordVal = My.Settings.emailPassword.ToString
+            emailPasswordVal = UnprotectPassword(My.Settings.emailPassword.ToString)
             emailNetworkVal = My.Settings.chkDefaultCred.ToString
 
             ' Only the exact text "Checked", as written by Save_Click, checks the box. Empty or
@@ -159,7 +178,7 @@ Public Class ePref
                 My.Settings.emailServer = txtMailServer.Text.ToString
                 My.Settings.emailRecpt = txtMailRecpt.Text.ToString
                 My.Settings.emailUserName = txtUsername.Text.ToString
-                My.Settings.emailPassword = txtPassword.Text.ToString
+                My.Settings.emailPassword = ProtectPassword(txtPassword.Text.ToString)
                 ' Save writes the user settings and Reload reads them back. The dialog stays open
                 ' afterwards.
                 My.Settings.Save()

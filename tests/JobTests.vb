@@ -78,13 +78,13 @@ Public Class JobTests
     Public Sub Job02_BrowseAddsSelectionsRefusesDuplicatesAndClears()
         Dim files = Fresh()
         Dim a = Directory.CreateDirectory(Path.Combine(files, "a")).FullName
-        Dim b = Directory.CreateDirectory(Path.Combine(files, "b")).FullName
+        Dim b = Directory.CreateDirectory(Path.Combine(files, "ab")).FullName
         Dim form = Start()
-        Click(form.Button1, a)
         Click(form.Button1, b)
-        Assert.Equal(a & vbCrLf & b, form.txtSelections.Text)
+        Click(form.Button1, a)
+        Assert.Equal(b & vbCrLf & a, form.txtSelections.Text)
         Assert.Equal({"Browse For Folder", "Duplication:"}, Click(form.Button1, a))
-        Assert.Equal(a & vbCrLf & b, form.txtSelections.Text)
+        Assert.Equal(b & vbCrLf & a, form.txtSelections.Text)
         form.Button3.PerformClick()
         Assert.Equal("", form.txtSelections.Text)
     End Sub
@@ -95,7 +95,7 @@ Public Class JobTests
         Dim data = Directory.CreateDirectory(Path.Combine(files, "data")).FullName
         Dim skip = Directory.CreateDirectory(Path.Combine(data, "skip")).FullName
         Dim form = Start()
-        form.txtSelections.Text = data
+        form.txtSelections.Text = data & vbCrLf & skip & "2"
         Assert.Equal({"Browse For Folder", "Error:"}, Click(form.butExlude, data))
         Click(form.butExlude, skip)
         Assert.Equal(skip & " /Exclude", form.txtExclude.Text)
@@ -296,11 +296,16 @@ Public Class JobTests
         Assert.Equal({"Syntax Error..."}, Click(mail.Save))
         Assert.Equal("", Settings.emailServer)
         mail.txtMailRecpt.Text = "a@example.com,b@example.com"
+        mail.txtPassword.Text = "mailpass"
         Assert.Empty(Click(mail.Save))
         Assert.Equal("Checked", Settings.emailOption)
         Assert.Equal("localhost:2525", Settings.emailServer)
         Assert.Equal("a@example.com,b@example.com", Settings.emailRecpt)
+        Assert.DoesNotContain("mailpass", Settings.emailPassword)
         Assert.Equal("&Close", mail.Cancel.Text)
+        mail.Close()
+        form.EMailSettingsToolStripMenuItem.PerformClick()
+        Assert.Equal("mailpass", Application.OpenForms.OfType(Of ePref).Single.txtPassword.Text)
     End Sub
 
     <Fact>
@@ -335,7 +340,7 @@ Public Class JobTests
             Settings.emailServer = "localhost:" & sink.Port
             Settings.emailRecpt = "ada@example.com"
             Settings.emailUserName = "mailuser"
-            Settings.emailPassword = "mailpass"
+            Settings.emailPassword = ePref.ProtectPassword("mailpass")
             Settings.Save()
             form.HelpToolStripMenuItem.PerformClick()
             form.RequestALicenseToolStripMenuItem.PerformClick()
@@ -347,6 +352,7 @@ Public Class JobTests
             Assert.Contains("RCPT TO:<support@backupvendor.example>", sink.Conversation)
             Assert.Contains("Ada Lovelace", sink.Conversation)
             Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("mailuser")), sink.Conversation)
+            Assert.Contains(Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("mailpass")), sink.Conversation)
             Assert.Contains("Ada Lovelace", File.ReadAllText(InFolder("lr.dat")))
         End Using
     End Sub
