@@ -46,7 +46,7 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Public Sub Job01_FirstStartEncryptsTheLicenceRecordAndFillsTheWindow()
+    Public Sub FirstStartEncryptsTheLicenceRecordAndFillsTheWindow()
         Fresh()
         Settings.DestFolder = "/backups\soloBackup\pc"
         Dim form = Start()
@@ -62,7 +62,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job01_LicensedCopyWhoseRecordDoesNotOpenReverts()
+    Public Sub LicensedCopyWhoseRecordDoesNotOpenReverts()
         Fresh()
         File.WriteAllText(InFolder("sbl.dat"), "not a licence")
         Settings.Licensed = "Licensed"
@@ -75,7 +75,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job02_BrowseAddsSelectionsRefusesDuplicatesAndClears()
+    Public Sub BrowseAddsSelectionsRefusesDuplicatesAndClears()
         Dim files = Fresh()
         Dim a = Directory.CreateDirectory(Path.Combine(files, "a")).FullName
         Dim b = Directory.CreateDirectory(Path.Combine(files, "ab")).FullName
@@ -90,7 +90,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job03_ExclusionsRefuseSelectionsAndDuplicatesAndClear()
+    Public Sub ExclusionsRefuseSelectionsAndDuplicatesAndClear()
         Dim files = Fresh()
         Dim data = Directory.CreateDirectory(Path.Combine(files, "data")).FullName
         Dim skip = Directory.CreateDirectory(Path.Combine(data, "skip")).FullName
@@ -105,7 +105,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job04_DestinationGetsTheComputerFolderAndClears()
+    Public Sub DestinationGetsTheComputerFolderAndClears()
         Dim files = Fresh()
         Dim form = Start()
         Click(form.ButtonDest, files)
@@ -115,7 +115,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job05_SaveWritesTheSetAndTheNextStartAsksNothing()
+    Public Sub SaveWritesTheSetAndTheNextStartAsksNothing()
         Dim files = Fresh()
         File.WriteAllBytes(InFolder("soloBackup.bks"), Unicode("/old"))
         Dim form = Start("No")
@@ -133,7 +133,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job06_SaveThenYesCreatesTheDailyScheduledJob()
+    Public Sub SaveThenYesCreatesTheDailyScheduledJob()
         Dim files = Fresh()
         Dim form = Start()
         form.txtSelections.Text = "/data"
@@ -155,7 +155,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job07_SelectionFileChangedOutsideIsImportedOrKept()
+    Public Sub SelectionFileChangedOutsideIsImportedOrKept()
         Fresh()
         File.WriteAllBytes(InFolder("soloBackup.bks"), Unicode("/x/a" & vbCrLf & "/x/a/skip /Exclude" & vbCrLf & "SystemState"))
         Dim form = Start("Yes")
@@ -176,7 +176,7 @@ Public Class JobTests
     <InlineData("2026-12-20 10:00:00", "Weekly Full/Sunday3/Sunday3 Full Backup.bkf")>
     <InlineData("2026-12-01 10:00:00", "Monthly Full/Dec/Dec Full Backup.bkf")>
     <InlineData("2027-01-01 10:00:00", "Yearly/2026/2026 Full Backup.bkf")>
-    Public Sub Job08_ScheduledRunBacksUpTheDaysSet(ByVal day As String, ByVal archive As String)
+    Public Sub ScheduledRunBacksUpTheDaysSet(ByVal day As String, ByVal archive As String)
         Dim dest = SavedSet(Fresh())
         Directory.CreateDirectory(Path.Combine(dest, "Monthly Full", "Dec"))
         File.WriteAllText(Path.Combine(dest, "Monthly Full", "Dec", "Dec Full Backup.bkf"), "last year")
@@ -193,7 +193,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job09_RunBackupNowBacksUpTodaysDailySetAndCloses()
+    Public Sub RunBackupNowBacksUpTodaysDailySetAndCloses()
         Dim dest = RunBackupNow(Fresh())
         Dim day = Now.DayOfWeek.ToString
         Dim listing = Archived(Path.Combine(dest, "Incremental", day, day & " Incremental Backup.bkf"))
@@ -202,7 +202,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job10_ResultsAreMailedAfterTheBackup()
+    Public Sub ResultsAreMailedAfterTheBackup()
         Using sink As New SmtpSink
             Dim files = Fresh()
             Settings.emailOption = "Checked"
@@ -218,7 +218,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job11_ShutdownIsRequestedAfterTheBackup()
+    Public Sub ShutdownIsRequestedAfterTheBackup()
         Dim requests = Path.Combine(Home, "shutdown.log")
         File.Delete(requests)
         Dim files = Fresh()
@@ -229,7 +229,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job12_ExploreBackupFilesNeedsADestination()
+    Public Sub ExploreBackupFilesNeedsADestination()
         Dim files = Fresh()
         Dim form = Start()
         Assert.Equal({"soloBackup"}, Click(form.ExploreBackupFilesToolStripMenuItem))
@@ -239,7 +239,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job13_LaunchWindowsBackupStartsItAndCloses()
+    Public Sub LaunchWindowsBackupStartsItAndCloses()
         Fresh()
         Dim form = Start()
         Assert.Empty(Click(form.LaunchWindowsBackupToolStripMenuItem))
@@ -247,7 +247,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job14_PreferencesLockUnlicensedOptionsAndSave()
+    Public Sub PreferencesLockUnlicensedOptionsAndSave()
         Fresh()
         Dim form = Start()
         form.PreferencesToolStripMenuItem.PerformClick()
@@ -262,7 +262,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job14_PreferencesWarnWithoutFullBackupsAndConfirmTheYearlySet()
+    Public Sub PreferencesWarnWithoutFullBackupsAndConfirmTheYearlySet()
         Fresh()
         Dim form = Start()
         Settings.Licensed = "Licensed"
@@ -281,7 +281,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job15_EmailSettingsEnableTheirFieldsRefuseSemicolonsAndSave()
+    Public Sub EmailSettingsEnableTheirFieldsRefuseSemicolonsAndSave()
         Fresh()
         Dim form = Start()
         form.EMailSettingsToolStripMenuItem.PerformClick()
@@ -309,7 +309,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job16_AboutBoxAtStartAndFromHelp()
+    Public Sub AboutBoxAtStartAndFromHelp()
         Fresh()
         Dim form = Start()
         Dim about = Application.OpenForms.OfType(Of AboutBox1).Single
@@ -326,13 +326,13 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job17_InstructionsAndReleaseNotesShipBesideTheProgram()
+    Public Sub InstructionsAndReleaseNotesShipBesideTheProgram()
         Assert.Contains("Preferences", File.ReadAllText(InFolder("Instructions.mht")))
         Assert.Contains("Version", File.ReadAllText(InFolder("Release Notes.txt")))
     End Sub
 
     <Fact>
-    Public Sub Job18_RequestALicenseByEmail()
+    Public Sub RequestALicenseByEmail()
         Using sink As New SmtpSink
             Fresh()
             Dim form = Start()
@@ -358,7 +358,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job19_GenerateLicenseRequestFileEnablesEnterLicense()
+    Public Sub GenerateLicenseRequestFileEnablesEnterLicense()
         Fresh()
         Dim form = Start()
         Assert.False(form.EnterLicenseToolStripMenuItem.Enabled)
@@ -370,7 +370,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job20_EnterLicenseAcceptsOnlyANumberThatOpensALicensedRecord()
+    Public Sub EnterLicenseAcceptsOnlyANumberThatOpensALicensedRecord()
         Fresh()
         File.WriteAllText(InFolder("lr.dat"), "request")
         Dim form = Start()
@@ -391,7 +391,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job21_ExitAndCloseEndTheProgram()
+    Public Sub ExitAndCloseEndTheProgram()
         Fresh()
         Dim form = Start()
         form.ExitToolStripMenuItem.PerformClick()
