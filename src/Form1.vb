@@ -49,7 +49,7 @@ Partial Public Class Form1
     Private strMAC, macType As String
     Private impFile As String = Nothing
     Private intMAC
-    Private regVal1 As String = My.Computer.Name
+    Private computerName As String = My.Computer.Name
     Private MySource As String = My.Application.Info.ProductName.ToString
     Private MyLog As String = "Application"
     Private MyDate As Date
@@ -523,7 +523,7 @@ done:
         ' handles shutdown. When noDaily is checked on a plain day, the run goes straight to
         ' quitApp with no mail and no shutdown.
         Dim currYear, dayOfMonth, currMonth As Integer
-        Dim lastYear, currDay, currDOW, doy, Year As String
+        Dim lastYear, currDay, currDOW, monthName, sundayName As String
         Dim fullCommand, reportDate As String
         Dim soloBackupFile As Boolean = File.Exists(bksFile)
 
@@ -556,38 +556,38 @@ done:
             currMonth = Now.Month
 
             reportDate = Nothing
-            doy = "UnKnown"
+            monthName = "UnKnown"
 
             ' These fixed English abbreviations name the monthly folders regardless of culture.
             ' For example, month 3 gives "Mar", so the file is MF\Mar\Mar Full Backup.bkf. The
             ' same path is reused every year.
             If currMonth = 1 Then
-                doy = "Jan"
+                monthName = "Jan"
             ElseIf currMonth = 2 Then
-                doy = "Feb"
+                monthName = "Feb"
             ElseIf currMonth = 3 Then
-                doy = "Mar"
+                monthName = "Mar"
             ElseIf currMonth = 4 Then
-                doy = "Apr"
+                monthName = "Apr"
             ElseIf currMonth = 5 Then
-                doy = "May"
+                monthName = "May"
             ElseIf currMonth = 6 Then
-                doy = "Jun"
+                monthName = "Jun"
             ElseIf currMonth = 7 Then
-                doy = "Jul"
+                monthName = "Jul"
             ElseIf currMonth = 8 Then
-                doy = "Aug"
+                monthName = "Aug"
             ElseIf currMonth = 9 Then
-                doy = "Sep"
+                monthName = "Sep"
             ElseIf currMonth = 10 Then
-                doy = "Oct"
+                monthName = "Oct"
             ElseIf currMonth = 11 Then
-                doy = "Nov"
+                monthName = "Nov"
             ElseIf currMonth = 12 Then
-                doy = "Dec"
+                monthName = "Dec"
             End If
 
-            If doy = "UnKnown" Then
+            If monthName = "UnKnown" Then
                 MsgBox("Error determining the month of the year!" & vbCrLf & "Exiting Program!", , "ERROR:")
                 GoTo quitApp
             End If
@@ -598,7 +598,7 @@ done:
                 ' Full folder. It backs up the monthly sets into YF\<lastYear>\. bksFile must be
                 ' restored before the monthly block below, because 1 January is also day 1 and
                 ' that job reuses the path.
-                If doy = "Jan" And currDay = "1" Then
+                If monthName = "Jan" And currDay = "1" Then
                     Dim jobs(0) As String
                     bksFile = Nothing
                     bksFile = My.Application.Info.DirectoryPath & "\soloBackupY.bks"
@@ -617,7 +617,7 @@ done:
                     & " /l:s /f " & """" & YF & "\" & lastYear & "\" & lastYear & " Full Backup.bkf" & """"
                     ' Wait=True blocks until ntbackup exits. The jobs therefore run one after
                     ' another, and the log files are finished before skipper reads them.
-                    Shell(fullCommand, 4, True)
+                    Shell(fullCommand, AppWinStyle.NormalNoFocus, True)
                     ' This must run before the monthly job, which would otherwise back up the
                     ' Monthly Full folder list instead of the user's selections.
                     bksFile = My.Application.Info.DirectoryPath & "\soloBackup.bks"
@@ -630,12 +630,12 @@ done:
                 ' monthly full set then replaces that day's weekly and daily jobs.
                 If currDay = "1" Then
                     fullCommand = "ntbackup.exe backup " & """@" & bksFile & """" _
-                    & " /n " & """" & doy & " Full Backup" & """" _
-                    & " /d " & """" & doy & " Full Backup" & """" _
-                    & " /n " & """" & doy & " Full Backup" & """" _
-                    & " /v:no /r:no /rs:no /hc:off /m normal /j " & """" & doy & "  Full Backup" & """" _
-                    & " /l:s /f " & """" & MF & "\" & doy & "\" & doy & " Full Backup.bkf" & """"
-                    Shell(fullCommand, 4, True)
+                    & " /n " & """" & monthName & " Full Backup" & """" _
+                    & " /d " & """" & monthName & " Full Backup" & """" _
+                    & " /n " & """" & monthName & " Full Backup" & """" _
+                    & " /v:no /r:no /rs:no /hc:off /m normal /j " & """" & monthName & "  Full Backup" & """" _
+                    & " /l:s /f " & """" & MF & "\" & monthName & "\" & monthName & " Full Backup.bkf" & """"
+                    Shell(fullCommand, AppWinStyle.NormalNoFocus, True)
                     GoTo skipper
                 End If
             End If
@@ -649,26 +649,25 @@ done:
                 If currDOW = "Sunday" Then
                     ' Sunday slot from day of month: days 1–7 are Sunday1, 8–14 Sunday2, 15–21
                     ' Sunday3, 22–28 Sunday4 and 29–31 Sunday5. For example, Sunday the 16th
-                    ' writes WF\Sunday3\Sunday3 Full Backup.bkf. The name is kept in the variable
-                    ' Year.
+                    ' writes WF\Sunday3\Sunday3 Full Backup.bkf.
                     If dayOfMonth > 0 And dayOfMonth < 8 Then
-                        Year = "Sunday1"
+                        sundayName = "Sunday1"
                     ElseIf dayOfMonth > 7 And dayOfMonth < 15 Then
-                        Year = "Sunday2"
+                        sundayName = "Sunday2"
                     ElseIf dayOfMonth > 14 And dayOfMonth < 22 Then
-                        Year = "Sunday3"
+                        sundayName = "Sunday3"
                     ElseIf dayOfMonth > 21 And dayOfMonth < 29 Then
-                        Year = "Sunday4"
+                        sundayName = "Sunday4"
                     ElseIf dayOfMonth > 28 And dayOfMonth < 32 Then
-                        Year = "Sunday5"
+                        sundayName = "Sunday5"
                     End If
                     fullCommand = "ntbackup.exe backup " & """@" & bksFile & """" _
-                    & " /n " & """" & Year & " Full Backup" & """" _
-                    & " /d " & """" & Year & " Full Backup" & """" _
-                    & " /n " & """" & Year & " Full Backup" & """" _
-                    & " /v:no /r:no /rs:no /hc:off /m normal /j " & """" & Year & " Full Backup" & """" _
-                    & " /l:s /f " & """" & WF & "\" & Year & "\" & Year & " Full Backup.bkf" & """"
-                    Shell(fullCommand, 4, True)
+                    & " /n " & """" & sundayName & " Full Backup" & """" _
+                    & " /d " & """" & sundayName & " Full Backup" & """" _
+                    & " /n " & """" & sundayName & " Full Backup" & """" _
+                    & " /v:no /r:no /rs:no /hc:off /m normal /j " & """" & sundayName & " Full Backup" & """" _
+                    & " /l:s /f " & """" & WF & "\" & sundayName & "\" & sundayName & " Full Backup.bkf" & """"
+                    Shell(fullCommand, AppWinStyle.NormalNoFocus, True)
                     GoTo skipper
                 Else
                     GoTo Incremental
@@ -691,7 +690,7 @@ Incremental:
                 & currDOW & " Incremental Backup" & """" _
                 & " /l:s /f " & """" & DI & "\" & currDOW & "\" _
                 & currDOW & " Incremental Backup.bkf" & """"
-                Shell(fullCommand, 4, True)
+                Shell(fullCommand, AppWinStyle.NormalNoFocus, True)
             End If
 
 
@@ -710,8 +709,8 @@ skipper:
 
             For Each foundFile As String In My.Computer.FileSystem.GetFiles(readLogFile, FileIO.SearchOption.SearchTopLevelOnly, "*.log")
 
-                Dim eventlog2 As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
-                If eventlog2.LastWriteTime.Date = Now.Date Then
+                Dim logFileInfo As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
+                If logFileInfo.LastWriteTime.Date = Now.Date Then
                     Dim strFile() As String = System.IO.File.ReadAllLines(foundFile)
                     For Each strLine2 In strFile
                         readLine = readLine & strLine2 & vbCrLf
@@ -725,11 +724,11 @@ skipper:
                 ' The server setting may carry a port as "host:port". For example, "host:587"
                 ' gives host and 587. Without a colon the port is 25. A non-numeric port fails
                 ' when assigned to Port and is caught below.
-                Dim strMessage() As String = emailServerVal.Split(":"c)
+                Dim serverParts() As String = emailServerVal.Split(":"c)
                 Dim mailServer, portNo As String
                 If emailServerVal.Contains(":") Then
-                    mailServer = strMessage(0)
-                    portNo = strMessage(1)
+                    mailServer = serverParts(0)
+                    portNo = serverParts(1)
                 Else
                     mailServer = emailServerVal
                     portNo = "25"
@@ -816,17 +815,17 @@ quitApp:
 
             FolderBrowserDialog1.Reset()
             FolderBrowserDialog1.Description = "Select a desination drive/folder to store the backup to." & vbCrLf _
-            & vbCrLf & "'\soloBackup\" & regVal1 & "' will be appended to the path!"
+            & vbCrLf & "'\soloBackup\" & computerName & "' will be appended to the path!"
             FolderBrowserDialog1.RootFolder = System.Environment.SpecialFolder.Desktop
             If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' A drive root already ends in "\". "D:\" becomes "D:\soloBackup\PC1", while
                 ' "D:\Backups" becomes "D:\Backups\soloBackup\PC1".
                 txtDest.Text = FolderBrowserDialog1.SelectedPath
                 If txtDest.Text.EndsWith(":\") Then
-                    txtDest.Text = FolderBrowserDialog1.SelectedPath & "soloBackup\" & regVal1
+                    txtDest.Text = FolderBrowserDialog1.SelectedPath & "soloBackup\" & computerName
                 Else
                     txtDest.Text = FolderBrowserDialog1.SelectedPath & _
-                            "\soloBackup\" & regVal1
+                            "\soloBackup\" & computerName
                 End If
             End If
 

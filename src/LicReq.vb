@@ -74,7 +74,7 @@ Public Class LicReq
             Me.Close()
         End Try
     End Sub
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
 
             My.Settings.FirstName = txtFirstName.Text.ToString

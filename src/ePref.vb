@@ -116,7 +116,7 @@ Public Class ePref
             Me.Close()
         End Try
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click
+    Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel.Click
         ' - Abort - don't save anything
         Me.Close()
     End Sub
