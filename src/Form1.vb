@@ -27,7 +27,6 @@ Partial Public Class Form1
     Private MF, WF, DI, YF As String
     Private passwordVal, readLineVal As String
     Private msgResp As MsgBoxResult
-    Private pwdForm As Form = New Form
     Private regSub, regWord As String
     Private reg As RegistryKey
     Private LicenseFile As String = My.Application.Info.DirectoryPath & "\"
@@ -50,7 +49,7 @@ Partial Public Class Form1
     Private impFile As String = Nothing
     Private intMAC
     Private computerName As String = My.Computer.Name
-    Private MySource As String = My.Application.Info.ProductName.ToString
+    Private MySource As String = My.Application.Info.ProductName
     Private MyLog As String = "Application"
     Private MyDate As Date
     Private MyWeekDay As String
@@ -82,9 +81,9 @@ Partial Public Class Form1
     ''' ".
     ''' </summary>
     Public Sub LogEvent(ByVal sourceTxt As String, ByVal exTxt As Exception)
-        MsgBox(sourceTxt & exTxt.Message.ToString, , "soloBackup Error:")
+        MsgBox(sourceTxt & exTxt.Message, , "soloBackup Error:")
         EventLog1.Source = MySource
-        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message.ToString, EventLogEntryType.Error)
+        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message, EventLogEntryType.Error)
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -268,9 +267,7 @@ Partial Public Class Form1
             Dim importYesNo As String = Nothing
             Dim strResp As String = Nothing
             Dim fromVars As String
-            Dim slct, xcld, sysState As String
-            slct = My.Settings.Selections.ToString
-            xcld = My.Settings.Exclude.ToString
+            Dim sysState As String
             sysState = Nothing
             fromVars = Nothing
             Dim endOfStream As String = "No"
@@ -387,7 +384,6 @@ runJob:
             For i = 0 To thrdNo - 1
                 Dim starter As ThreadStart
                 starter = New ThreadStart(AddressOf RunJob)
-                ActiveThreads(i) = Nothing
                 ActiveThreads(i) = New Threading.Thread(starter)
                 ActiveThreads(i).Name = i.ToString
                 ActiveThreadsState(i) = 0
@@ -400,14 +396,12 @@ done:
             If showAboutVal = Nothing Then
             ElseIf showAboutVal = "Checked" Then
 
-                Dim nextFrm As Form = New Form
-                nextFrm = AboutBox1
-                nextFrm.Show()
+                AboutBox1.Show()
             End If
 
-            If SelectVal.ToString = Nothing Then
+            If SelectVal = Nothing Then
             Else
-                txtSelections.Text = SelectVal.ToString
+                txtSelections.Text = SelectVal
             End If
             If SysStateVal = "Checked" Then
                 chkSysState.CheckState = CheckState.Checked
@@ -416,11 +410,11 @@ done:
             End If
             If ExclVal = Nothing Then
             Else
-                txtExclude.Text = ExclVal.ToString
+                txtExclude.Text = ExclVal
             End If
             If DestFolderVal = Nothing Then
             Else
-                txtDest.Text = DestFolderVal.ToString
+                txtDest.Text = DestFolderVal
             End If
             If importYesNo = "No" Then
                 cmdSave.Text = "&Save"
@@ -507,9 +501,9 @@ done:
             impFile = "Yes"
 
         Catch ex As Exception
-            MsgBox("An Error has occured: " & ex.Message.ToString)
+            MsgBox("An Error has occured: " & ex.Message)
             EventLog1.Source = MySource
-            EventLog.WriteEntry(MySource, "An Error has occured: " & ex.Message.ToString)
+            EventLog.WriteEntry(MySource, "An Error has occured: " & ex.Message)
             cmdSave.Text = "&Close"
         End Try
     End Sub
@@ -547,9 +541,8 @@ done:
             YF = DestFolderVal & "\Yearly"
 
             currYear = Now.Year
-            ' currYear.ToString is converted back to a number for the subtraction, and the result
-            ' is stored as text. It names both the yearly folder and the set description.
-            lastYear = currYear.ToString - 1
+            ' lastYear names both the yearly folder and the set description.
+            lastYear = (currYear - 1).ToString
             currDay = Now.Day.ToString
             dayOfMonth = Now.Day
             currDOW = Now.DayOfWeek.ToString
@@ -600,7 +593,6 @@ done:
                 ' that job reuses the path.
                 If monthName = "Jan" And currDay = "1" Then
                     Dim jobs(0) As String
-                    bksFile = Nothing
                     bksFile = My.Application.Info.DirectoryPath & "\soloBackupY.bks"
                     jobs(0) = MF
                     Dim jobDetails As String = ""
@@ -797,7 +789,7 @@ quitApp:
                 Else
                     ' Only one folder is added per dialog, each on its own line in the selections
                     ' list.
-                    If txtSelections.Lines.Contains(FolderBrowserDialog1.SelectedPath.ToString) Then
+                    If txtSelections.Lines.Contains(FolderBrowserDialog1.SelectedPath) Then
                         MsgBox("You selected an item that is already in the Selections list.", , "Duplication:")
                     Else
                         txtSelections.Text += vbCrLf & FolderBrowserDialog1.SelectedPath
@@ -850,7 +842,7 @@ quitApp:
                     MsgBox("The item you selected is already in the Exclude list.", , "Duplicate:")
                 Else
                     ' A path that is a line of the Selections list is refused as an exclusion.
-                    If txtSelections.Lines.Contains(FolderBrowserDialog1.SelectedPath.ToString) Then
+                    If txtSelections.Lines.Contains(FolderBrowserDialog1.SelectedPath) Then
                         MsgBox("You are trying to exclude an item that's listed" _
                                & vbCrLf & "in the Selections list. If you don't want to backup" _
                                & vbCrLf & "this selection then remove it from the Selections list.", , "Error:")
@@ -965,8 +957,7 @@ quitApp:
 
                 msgResponse = MsgBox("Would you like to create a soloBackup scheduled job now?", MsgBoxStyle.YesNo, "")
                 If msgResponse = vbYes Then
-                    pwdForm = LoginForm1
-                    pwdForm.Show()
+                    LoginForm1.Show()
                     ' The form stays open while LoginForm1 sets up the scheduled job.
                     GoTo skipClose
                 End If
@@ -1011,9 +1002,7 @@ skipClose:
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Try
-            Dim nextFrm As Form = New Form
-            nextFrm = AboutBox1
-            nextFrm.Show()
+            AboutBox1.Show()
         Catch ex As Exception
             LogEvent("Show About Form Errro: ", ex)
             Me.Close()
@@ -1040,9 +1029,7 @@ skipClose:
 
     Private Sub PreferencesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreferencesToolStripMenuItem.Click
         Try
-            Dim nextFrm As Form = New Form
-            nextFrm = Pref
-            nextFrm.Show()
+            Pref.Show()
         Catch ex As Exception
             LogEvent("Show Preferences Form Error: ", ex)
             Me.Close()
@@ -1051,9 +1038,7 @@ skipClose:
 
     Private Sub EMailSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EMailSettingsToolStripMenuItem.Click
         Try
-            Dim nextFrm As Form = New Form
-            nextFrm = ePref
-            nextFrm.Show()
+            ePref.Show()
         Catch ex As Exception
             LogEvent("Show eMail Setting Form Error: ", ex)
             Me.Close()
@@ -1093,9 +1078,7 @@ skipClose:
 
     Private Sub RequestALicenseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RequestALicenseToolStripMenuItem.Click
         Try
-            Dim nextFrm As Form = New Form
-            nextFrm = LicReq
-            nextFrm.Show()
+            LicReq.Show()
         Catch ex As Exception
             LogEvent("Show License Request Form Error: ", ex)
             Me.Close()
@@ -1104,8 +1087,6 @@ skipClose:
 
     Private Sub EnterLicenseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnterLicenseToolStripMenuItem.Click
         Try
-            Dim nextFrm As Form = New Form
-            nextFrm = EnterLic
             EnterLic.Show()
         Catch ex As Exception
             LogEvent("Show Enter License Form Error: ", ex)

@@ -27,17 +27,17 @@ Public Class LicReq
     Private msgBody As String
     Private emailserverVal As String
 
-    Private MySource As String = My.Application.Info.ProductName.ToString
+    Private MySource As String = My.Application.Info.ProductName
     Private MyLog As String = "Application"
     ''' <summary>
     ''' Shows the error to the user, then writes it to the Application event log under the product
     ''' name as source.
     ''' </summary>
     Public Sub LogEvent(ByVal sourceTxt As String, ByVal exTxt As Exception)
-        MsgBox(sourceTxt & exTxt.Message.ToString)
+        MsgBox(sourceTxt & exTxt.Message)
         EventLog1.Source = MySource
         'Use the following line to write source text to the event log.
-        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message.ToString, EventLogEntryType.Error)
+        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message, EventLogEntryType.Error)
     End Sub
     Private Sub LicReq_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -77,9 +77,9 @@ Public Class LicReq
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
 
-            My.Settings.FirstName = txtFirstName.Text.ToString
-            My.Settings.LastName = txtLastName.Text.ToString
-            My.Settings.userEmailAddress = txtEmail.Text.ToString
+            My.Settings.FirstName = txtFirstName.Text
+            My.Settings.LastName = txtLastName.Text
+            My.Settings.userEmailAddress = txtEmail.Text
             emailNetworkVal = My.Settings.chkDefaultCred.ToString
             emailserverVal = My.Settings.emailServer.ToString
             username = My.Settings.emailUserName.ToString
@@ -91,16 +91,16 @@ Public Class LicReq
             "Unlicensed" & vbCrLf & _
              My.Computer.Name.ToString & vbCrLf & _
              My.Computer.Info.OSPlatform & vbCrLf & _
-            txtFirstName.Text.ToString & " " & _
-            txtLastName.Text.ToString & vbCrLf & _
-            txtEmail.Text.ToString
+            txtFirstName.Text & " " & _
+            txtLastName.Text & vbCrLf & _
+            txtEmail.Text
             ' Each request overwrites lr.dat in the application folder; this copy always says
             ' "Unlicensed", while the email body uses the Licensed setting.
             System.IO.File.WriteAllText(strCurInfo, strCurInfoTXT)
 
-            msgBody = txtFirstName.Text.ToString & " " & _
-                                    txtLastName.Text.ToString & vbCrLf & _
-                                    txtEmail.Text.ToString & vbCrLf & vbCrLf & _
+            msgBody = txtFirstName.Text & " " & _
+                                    txtLastName.Text & vbCrLf & _
+                                    txtEmail.Text & vbCrLf & vbCrLf & _
                                     "MAC:" & My.Settings.MAC.ToString & vbCrLf & _
                                     My.Settings.InstallDate.ToShortDateString & vbCrLf & _
                                     My.Application.Info.Version.ToString & vbCrLf & _
@@ -112,8 +112,8 @@ Public Class LicReq
 
             subject = "soloBackup License Request"
 
-            body = msgBody.ToString
-            from = txtEmail.Text.ToString
+            body = msgBody
+            from = txtEmail.Text
             recpt = My.Settings.supportEmail.ToString
             ' A port after the colon overrides the default, e.g. "mail.host:587" gives server
             ' "mail.host" and port 587, while "mail.host" alone uses port 25.
@@ -171,9 +171,9 @@ Public Class LicReq
     ''' The same check is repeated in all three TextChanged handlers; keep them identical.
     ''' </summary>
     Private Sub txtFirstName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFirstName.TextChanged
-        If txtFirstName.Text.ToString <> "" And txtFirstName.Text.ToString <> Nothing And _
-            txtLastName.Text.ToString <> "" And txtLastName.Text.ToString <> Nothing And _
-        txtEmail.Text.ToString <> "" And txtEmail.Text.ToString <> Nothing _
+        If txtFirstName.Text <> "" And txtFirstName.Text <> Nothing And _
+            txtLastName.Text <> "" And txtLastName.Text <> Nothing And _
+        txtEmail.Text <> "" And txtEmail.Text <> Nothing _
          Then
             Button1.Enabled = True
         Else
@@ -182,9 +182,9 @@ Public Class LicReq
 
     End Sub
     Private Sub txtLastName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLastName.TextChanged
-        If txtFirstName.Text.ToString <> "" And txtFirstName.Text.ToString <> Nothing And _
-            txtLastName.Text.ToString <> "" And txtLastName.Text.ToString <> Nothing And _
-        txtEmail.Text.ToString <> "" And txtEmail.Text.ToString <> Nothing _
+        If txtFirstName.Text <> "" And txtFirstName.Text <> Nothing And _
+            txtLastName.Text <> "" And txtLastName.Text <> Nothing And _
+        txtEmail.Text <> "" And txtEmail.Text <> Nothing _
          Then
             Button1.Enabled = True
         Else
@@ -194,9 +194,9 @@ Public Class LicReq
 
     End Sub
     Private Sub txtEmail_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEmail.TextChanged
-        If txtFirstName.Text.ToString <> "" And txtFirstName.Text.ToString <> Nothing And _
-            txtLastName.Text.ToString <> "" And txtLastName.Text.ToString <> Nothing And _
-        txtEmail.Text.ToString <> "" And txtEmail.Text.ToString <> Nothing _
+        If txtFirstName.Text <> "" And txtFirstName.Text <> Nothing And _
+            txtLastName.Text <> "" And txtLastName.Text <> Nothing And _
+        txtEmail.Text <> "" And txtEmail.Text <> Nothing _
          Then
             Button1.Enabled = True
         Else

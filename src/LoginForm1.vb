@@ -1,14 +1,14 @@
 Public Class LoginForm1
-    Private MySource As String = My.Application.Info.ProductName.ToString
+    Private MySource As String = My.Application.Info.ProductName
 
     ''' <summary>
     ''' Shows the error to the user, then writes it to the Application event log under the product
     ''' name.
     ''' </summary>
     Public Sub LogEvent(ByVal sourceTxt As String, ByVal exTxt As Exception)
-        MsgBox(sourceTxt & exTxt.Message.ToString)
+        MsgBox(sourceTxt & exTxt.Message)
         EventLog1.Source = MySource
-        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message.ToString, EventLogEntryType.Error)
+        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message, EventLogEntryType.Error)
     End Sub
 
     Private Sub LoginForm1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

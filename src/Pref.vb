@@ -14,7 +14,7 @@ Public Class Pref
     ''' <summary>
     ''' The product name is the event source for every entry this form writes.
     ''' </summary>
-    Dim MySource As String = My.Application.Info.ProductName.ToString
+    Dim MySource As String = My.Application.Info.ProductName
     Dim MyLog As String = "Application"
     ''' <summary>
     ''' Shows the error first and then writes it under the product name in the Application log.
@@ -23,11 +23,11 @@ Public Class Pref
     ''' </summary>
     Sub LogEvent(ByVal sourceTxt As String, ByVal exTxt As Exception)
         ' Write out errors to the event log.
-        MsgBox(sourceTxt & exTxt.Message.ToString)
+        MsgBox(sourceTxt & exTxt.Message)
         EventLog1.Source = MySource
         ' The shared WriteEntry overload takes the source directly and does not depend on
         ' EventLog1.
-        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message.ToString, EventLogEntryType.Error)
+        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message, EventLogEntryType.Error)
     End Sub
     Private Sub Pref_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try

@@ -7,7 +7,7 @@ Imports System.Security.Cryptography
 
 Public Class ePref
     Dim emailOptionVal, emailServerVal, emailRecptVal, emailUsernameVal, emailPasswordVal, emailNetworkVal As String
-    Dim MySource As String = My.Application.Info.ProductName.ToString
+    Dim MySource As String = My.Application.Info.ProductName
     Dim MyLog As String = "Application"
 
     ''' <summary>
@@ -15,9 +15,9 @@ Public Class ePref
     ''' name.
     ''' </summary>
     Sub LogEvent(ByVal sourceTxt As String, ByVal exTxt As Exception)
-        MsgBox(sourceTxt & exTxt.Message.ToString)
+        MsgBox(sourceTxt & exTxt.Message)
         EventLog1.Source = MySource
-        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message.ToString, EventLogEntryType.Error)
+        EventLog.WriteEntry(MySource, sourceTxt & ": " & exTxt.Message, EventLogEntryType.Error)
     End Sub
 
     ''' <summary>
@@ -175,10 +175,10 @@ Public Class ePref
                     My.Settings.chkDefaultCred = "Checked"
                 Else : My.Settings.chkDefaultCred = "Unchecked"
                 End If
-                My.Settings.emailServer = txtMailServer.Text.ToString
-                My.Settings.emailRecpt = txtMailRecpt.Text.ToString
-                My.Settings.emailUserName = txtUsername.Text.ToString
-                My.Settings.emailPassword = ProtectPassword(txtPassword.Text.ToString)
+                My.Settings.emailServer = txtMailServer.Text
+                My.Settings.emailRecpt = txtMailRecpt.Text
+                My.Settings.emailUserName = txtUsername.Text
+                My.Settings.emailPassword = ProtectPassword(txtPassword.Text)
                 ' Save writes the user settings and Reload reads them back. The dialog stays open
                 ' afterwards.
                 My.Settings.Save()
